@@ -9,116 +9,6 @@ Namespace ASP
 Partial Public Class pharmacy_erxlinking_aspx
     Inherits Global.Pharmacy_ErxLinking
 
-    '''<summary>
-    '''UpdatePanel7 control.
-    '''</summary>
-    Protected WithEvents UpdatePanel7 As Global.System.Web.UI.UpdatePanel
-
-    '''<summary>
-    '''divPriorRequest control.
-    '''</summary>
-    Protected WithEvents divPriorRequest As Global.System.Web.UI.HtmlControls.HtmlGenericControl
-
-    '''<summary>
-    '''rptProirRequest control.
-    '''</summary>
-    Protected WithEvents rptProirRequest As Global.System.Web.UI.WebControls.Repeater
-
-    '''<summary>
-    '''divPatientOriorRequest control.
-    '''</summary>
-    Protected WithEvents divPatientOriorRequest As Global.System.Web.UI.HtmlControls.HtmlGenericControl
-
-    '''<summary>
-    '''lblAllergyMedicine control.
-    '''</summary>
-    Protected WithEvents lblAllergyMedicine As Global.System.Web.UI.WebControls.Label
-
-    '''<summary>
-    '''btRefresh control.
-    '''</summary>
-    Protected WithEvents btRefresh As Global.System.Web.UI.WebControls.Button
-
-    '''<summary>
-    '''btSave control.
-    '''</summary>
-    Protected WithEvents btSave As Global.System.Web.UI.WebControls.Button
-
-    '''<summary>
-    '''btPriorRequest control.
-    '''</summary>
-    Protected WithEvents btPriorRequest As Global.System.Web.UI.WebControls.Button
-
-    '''<summary>
-    '''CloseButton control.
-    '''</summary>
-    Protected WithEvents CloseButton As Global.System.Web.UI.WebControls.Button
-
-    '''<summary>
-    '''btErxEdit control.
-    '''</summary>
-    Protected WithEvents btErxEdit As Global.System.Web.UI.HtmlControls.HtmlInputButton
-
-    '''<summary>
-    '''bterxDiagnosisSave control.
-    '''</summary>
-    Protected WithEvents bterxDiagnosisSave As Global.System.Web.UI.HtmlControls.HtmlInputButton
-
-    '''<summary>
-    '''btnCanelDiagnosis control.
-    '''</summary>
-    Protected WithEvents btnCanelDiagnosis As Global.System.Web.UI.HtmlControls.HtmlInputButton
-
-    '''<summary>
-    '''btnStatusCheck control.
-    '''</summary>
-    Protected WithEvents btnStatusCheck As Global.System.Web.UI.HtmlControls.HtmlInputButton
-
-    '''<summary>
-    '''btnPtAuth control.
-    '''</summary>
-    Protected WithEvents btnPtAuth As Global.System.Web.UI.HtmlControls.HtmlInputButton
-
-    '''<summary>
-    '''btnUpdateDispense control.
-    '''</summary>
-    Protected WithEvents btnUpdateDispense As Global.System.Web.UI.HtmlControls.HtmlInputButton
-
-    '''<summary>
-    '''hfDignosysPtNo control.
-    '''</summary>
-    Protected WithEvents hfDignosysPtNo As Global.System.Web.UI.WebControls.HiddenField
-
-    '''<summary>
-    '''hfDignosysDrslno control.
-    '''</summary>
-    Protected WithEvents hfDignosysDrslno As Global.System.Web.UI.WebControls.HiddenField
-
-    '''<summary>
-    '''hfexrsDoCode control.
-    '''</summary>
-    Protected WithEvents hfexrsDoCode As Global.System.Web.UI.WebControls.HiddenField
-
-    '''<summary>
-    '''hferxStatus control.
-    '''</summary>
-    Protected WithEvents hferxStatus As Global.System.Web.UI.WebControls.HiddenField
-
-    '''<summary>
-    '''hfbmcSlbo control.
-    '''</summary>
-    Protected WithEvents hfbmcSlbo As Global.System.Web.UI.WebControls.HiddenField
-
-    '''<summary>
-    '''Div1 control.
-    '''</summary>
-    Protected WithEvents Div1 As Global.System.Web.UI.HtmlControls.HtmlGenericControl
-
-    '''<summary>
-    '''txtErxRefNoCancel control.
-    '''</summary>
-    Protected WithEvents txtErxRefNoCancel As Global.System.Web.UI.HtmlControls.HtmlInputText
-
     Public Sub __DataBinding__control121(ByVal sender As Object, ByVal e As EventArgs)
         Dim container As RepeaterItem
         Dim target As TextBox = CType(sender, TextBox)
@@ -570,7 +460,8 @@ Partial Public Class pharmacy_erxlinking_aspx
         UpdatePanel7 = panel
         panel.ContentTemplate = New CompiledTemplateBuilder(New BuildTemplateMethod(AddressOf __BuildControl__control29))
         panel.ID = "UpdatePanel7"
-        CType(panel, IAttributeAccessor).SetAttribute("style", "height:100%;")
+        Dim accessor As IAttributeAccessor = TryCast(CObj(panel), IAttributeAccessor)
+        If accessor IsNot Nothing Then accessor.SetAttribute("style", "height:100%;")
         Return panel
     End Function
 

@@ -508,5 +508,290 @@ Partial Public Class pharmacy_erxlinking_aspx
         Return builtTrigger
     End Function
 
+    <DebuggerNonUserCode()>
+    Private Function __BuildControlhidcurdate() As HtmlInputHidden
+        Dim builtControl As HtmlInputHidden
+        Dim ctl As New HtmlInputHidden()
+        hidcurdate = ctl
+        ctl.TemplateControl = Me
+        CType(ctl, IAttributeAccessor).SetAttribute("type", "hidden")
+        ctl.ID = "hidcurdate"
+        builtControl = ctl
+        Return builtControl
+    End Function
+
+    <DebuggerNonUserCode()>
+    Private Function __BuildControlhidcurday() As HtmlInputHidden
+        Dim builtControl As HtmlInputHidden
+        Dim ctl As New HtmlInputHidden()
+        hidcurday = ctl
+        ctl.TemplateControl = Me
+        CType(ctl, IAttributeAccessor).SetAttribute("type", "hidden")
+        ctl.ID = "hidcurday"
+        builtControl = ctl
+        Return builtControl
+    End Function
+
+    <DebuggerNonUserCode()>
+    Private Function __BuildControlhidcurmonth() As HtmlInputHidden
+        Dim builtControl As HtmlInputHidden
+        Dim ctl As New HtmlInputHidden()
+        hidcurmonth = ctl
+        ctl.TemplateControl = Me
+        CType(ctl, IAttributeAccessor).SetAttribute("type", "hidden")
+        ctl.ID = "hidcurmonth"
+        builtControl = ctl
+        Return builtControl
+    End Function
+
+    <DebuggerNonUserCode()>
+    Private Function __BuildControlhidcuryear() As HtmlInputHidden
+        Dim builtControl As HtmlInputHidden
+        Dim ctl As New HtmlInputHidden()
+        hidcuryear = ctl
+        ctl.TemplateControl = Me
+        CType(ctl, IAttributeAccessor).SetAttribute("type", "hidden")
+        ctl.ID = "hidcuryear"
+        builtControl = ctl
+        Return builtControl
+    End Function
+
+    <DebuggerNonUserCode()>
+    Private Function __BuildControlhidrefno() As HtmlInputHidden
+        Dim builtControl As HtmlInputHidden
+        Dim ctl As New HtmlInputHidden()
+        hidrefno = ctl
+        ctl.TemplateControl = Me
+        CType(ctl, IAttributeAccessor).SetAttribute("type", "hidden")
+        ctl.ID = "hidrefno"
+        builtControl = ctl
+        Return builtControl
+    End Function
+
+    <DebuggerNonUserCode()>
+    Private Function __BuildControlhidmemid() As HtmlInputHidden
+        Dim builtControl As HtmlInputHidden
+        Dim ctl As New HtmlInputHidden()
+        hidmemid = ctl
+        ctl.TemplateControl = Me
+        CType(ctl, IAttributeAccessor).SetAttribute("type", "hidden")
+        ctl.ID = "hidmemid"
+        builtControl = ctl
+        Return builtControl
+    End Function
+
+    <DebuggerNonUserCode()>
+    Private Function __BuildControlhiddrslno() As HtmlInputHidden
+        Dim builtControl As HtmlInputHidden
+        Dim ctl As New HtmlInputHidden()
+        hiddrslno = ctl
+        ctl.TemplateControl = Me
+        CType(ctl, IAttributeAccessor).SetAttribute("type", "hidden")
+        ctl.ID = "hiddrslno"
+        builtControl = ctl
+        Return builtControl
+    End Function
+
+    <DebuggerNonUserCode()>
+    Private Function __BuildControlhiderxupid() As HtmlInputHidden
+        Dim builtControl As HtmlInputHidden
+        Dim ctl As New HtmlInputHidden()
+        hiderxupid = ctl
+        ctl.TemplateControl = Me
+        CType(ctl, IAttributeAccessor).SetAttribute("type", "hidden")
+        ctl.ID = "hiderxupid"
+        builtControl = ctl
+        Return builtControl
+    End Function
+
+    <DebuggerNonUserCode()>
+    Private Function __BuildControlhfptno() As HtmlInputHidden
+        Dim builtControl As HtmlInputHidden
+        Dim ctl As New HtmlInputHidden()
+        hfptno = ctl
+        ctl.TemplateControl = Me
+        CType(ctl, IAttributeAccessor).SetAttribute("type", "hidden")
+        ctl.ID = "hfptno"
+        builtControl = ctl
+        Return builtControl
+    End Function
+
+    <DebuggerNonUserCode()>
+    Private Function __BuildControltxterxrefno() As HtmlInputText
+        Dim builtControl As HtmlInputText
+        Dim ctl As New HtmlInputText()
+        txterxrefno = ctl
+        ctl.TemplateControl = Me
+        CType(ctl, IAttributeAccessor).SetAttribute("type", "text")
+        ctl.ID = "txterxrefno"
+        ctl.Name = "txterxrefno"
+        CType(ctl, IAttributeAccessor).SetAttribute("class", "input_single ")
+        ctl.MaxLength = 10
+        ctl.Value = ""
+        CType(ctl, IAttributeAccessor).SetAttribute("placeholder", "Erx Ref No")
+        builtControl = ctl
+        Return builtControl
+    End Function
+
+    <DebuggerNonUserCode()>
+    Private Function __BuildControltxtmemid() As HtmlInputText
+        Dim builtControl As HtmlInputText
+        Dim ctl As New HtmlInputText()
+        txtmemid = ctl
+        ctl.TemplateControl = Me
+        ctl.ID = "txtmemid"
+        ctl.Name = "txtmemid"
+        CType(ctl, IAttributeAccessor).SetAttribute("class", "input_single")
+        CType(ctl, IAttributeAccessor).SetAttribute("placeholder", "Member ID")
+        builtControl = ctl
+        Return builtControl
+    End Function
+
+    <DebuggerNonUserCode()>
+    Private Function __BuildControltxtPatientName() As HtmlInputText
+        Dim builtControl As HtmlInputText
+        Dim ctl As New HtmlInputText()
+        txtPatientName = ctl
+        ctl.TemplateControl = Me
+        CType(ctl, IAttributeAccessor).SetAttribute("type", "text")
+        ctl.ID = "txtPatientName"
+        ctl.Name = "txtPatientName"
+        CType(ctl, IAttributeAccessor).SetAttribute("class", "input_single")
+        ctl.MaxLength = 100
+        ctl.Value = ""
+        CType(ctl, IAttributeAccessor).SetAttribute("placeholder", "Patient Name")
+        builtControl = ctl
+        Return builtControl
+    End Function
+
+    <DebuggerNonUserCode()>
+    Private Function __BuildControltxtPatientNo() As HtmlInputText
+        Dim builtControl As HtmlInputText
+        Dim ctl As New HtmlInputText()
+        txtPatientNo = ctl
+        ctl.TemplateControl = Me
+        CType(ctl, IAttributeAccessor).SetAttribute("type", "text")
+        ctl.ID = "txtPatientNo"
+        ctl.Name = "txtPatientNo"
+        CType(ctl, IAttributeAccessor).SetAttribute("class", "input_single")
+        ctl.MaxLength = 100
+        CType(ctl, IAttributeAccessor).SetAttribute("placeholder", "Patient ID")
+        ctl.Value = ""
+        builtControl = ctl
+        Return builtControl
+    End Function
+
+    <DebuggerNonUserCode()>
+    Private Function __BuildControlcmbStatus() As HtmlSelect
+        Dim builtControl As HtmlSelect
+        Dim ctl As New HtmlSelect()
+        cmbStatus = ctl
+        ctl.TemplateControl = Me
+        ctl.ID = "cmbStatus"
+        ctl.Name = "cmbStatus"
+        CType(ctl, IAttributeAccessor).SetAttribute("class", "input_single W93")
+        CType(ctl, IAttributeAccessor).SetAttribute("placeholder", "Status")
+        Dim parser As IParserAccessor = ctl
+        parser.AddParsedSubObject(New ListItem("", ""))
+        parser.AddParsedSubObject(New ListItem("Bill Now", "Bill Now"))
+        parser.AddParsedSubObject(New ListItem("Download eRx", "Download eRx"))
+        parser.AddParsedSubObject(New ListItem("Send P.A. Req.", "Send P.A. Req."))
+        parser.AddParsedSubObject(New ListItem("Update Dispense", "Update Dispense"))
+        parser.AddParsedSubObject(New ListItem("Waiting for Auth", "Waiting for Auth"))
+        builtControl = ctl
+        Return builtControl
+    End Function
+
+    <DebuggerNonUserCode()>
+    Private Function __BuildControlaspsearchBtn() As Button
+        Dim builtControl As Button
+        Dim ctl As New Button()
+        aspsearchBtn = ctl
+        ctl.ApplyStyleSheetSkin(Me)
+        ctl.ID = "aspsearchBtn"
+        CType(ctl, IAttributeAccessor).SetAttribute("Style", "display: none")
+        ctl.UseSubmitBehavior = False
+        builtControl = ctl
+        Return builtControl
+    End Function
+
+    <DebuggerNonUserCode()>
+    Private Function __BuildControlaspsendPABtn() As Button
+        Dim builtControl As Button
+        Dim ctl As New Button()
+        aspsendPABtn = ctl
+        ctl.ApplyStyleSheetSkin(Me)
+        ctl.ID = "aspsendPABtn"
+        CType(ctl, IAttributeAccessor).SetAttribute("Style", "display: none")
+        ctl.UseSubmitBehavior = False
+        builtControl = ctl
+        Return builtControl
+    End Function
+
+    <DebuggerNonUserCode()>
+    Private Function __BuildControlaspdownloadERXBtn() As Button
+        Dim builtControl As Button
+        Dim ctl As New Button()
+        aspdownloadERXBtn = ctl
+        ctl.ApplyStyleSheetSkin(Me)
+        ctl.ID = "aspdownloadERXBtn"
+        CType(ctl, IAttributeAccessor).SetAttribute("Style", "display: none")
+        ctl.UseSubmitBehavior = False
+        builtControl = ctl
+        Return builtControl
+    End Function
+
+    <DebuggerNonUserCode()>
+    Private Function __BuildControlaspupadetDispnBtn() As Button
+        Dim builtControl As Button
+        Dim ctl As New Button()
+        aspupadetDispnBtn = ctl
+        ctl.ApplyStyleSheetSkin(Me)
+        ctl.ID = "aspupadetDispnBtn"
+        CType(ctl, IAttributeAccessor).SetAttribute("Style", "display: none")
+        ctl.UseSubmitBehavior = False
+        builtControl = ctl
+        Return builtControl
+    End Function
+
+    <DebuggerNonUserCode()>
+    Private Function __BuildControlaspWaitngForAuthBtn() As Button
+        Dim builtControl As Button
+        Dim ctl As New Button()
+        aspWaitngForAuthBtn = ctl
+        ctl.ApplyStyleSheetSkin(Me)
+        ctl.ID = "aspWaitngForAuthBtn"
+        CType(ctl, IAttributeAccessor).SetAttribute("Style", "display: none")
+        ctl.UseSubmitBehavior = False
+        builtControl = ctl
+        Return builtControl
+    End Function
+
+    <DebuggerNonUserCode()>
+    Private Function __BuildControlaspremoveBtn() As Button
+        Dim builtControl As Button
+        Dim ctl As New Button()
+        aspremoveBtn = ctl
+        ctl.ApplyStyleSheetSkin(Me)
+        ctl.ID = "aspremoveBtn"
+        CType(ctl, IAttributeAccessor).SetAttribute("Style", "display: none")
+        ctl.UseSubmitBehavior = False
+        builtControl = ctl
+        Return builtControl
+    End Function
+
+    <DebuggerNonUserCode()>
+    Private Function __BuildControlbtnRefreshDownload() As Button
+        Dim builtControl As Button
+        Dim ctl As New Button()
+        btnRefreshDownload = ctl
+        ctl.ApplyStyleSheetSkin(Me)
+        ctl.ID = "btnRefreshDownload"
+        CType(ctl, IAttributeAccessor).SetAttribute("Style", "display: none")
+        ctl.UseSubmitBehavior = False
+        builtControl = ctl
+        Return builtControl
+    End Function
+
 End Class
 End Namespace

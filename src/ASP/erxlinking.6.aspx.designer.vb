@@ -202,8 +202,30 @@ Partial Public Class pharmacy_erxlinking_aspx
     End Function
 
     <System.Diagnostics.DebuggerNonUserCode()>
+    Private Function __BuildControlScriptManager1() As System.Web.UI.ScriptManager
+        Dim manager As New System.Web.UI.ScriptManager()
+        ScriptManager1 = manager
+        manager.ID = "ScriptManager1"
+        Return manager
+    End Function
+
+    <System.Diagnostics.DebuggerNonUserCode()>
+    Private Function __BuildControlHead1() As System.Web.UI.HtmlControls.HtmlHead
+        Dim head As New System.Web.UI.HtmlControls.HtmlHead("head")
+        Head1 = head
+        head.ID = "Head1"
+        Dim title As New System.Web.UI.HtmlControls.HtmlTitle()
+        Dim parser As System.Web.UI.IParserAccessor = head
+        parser.AddParsedSubObject(New System.Web.UI.LiteralControl(vbCrLf & "    <meta http-equiv=""Content-Type"" content=""text/html; charset=utf-8"" />" & vbCrLf & "    "))
+        parser.AddParsedSubObject(title)
+        parser.AddParsedSubObject(New System.Web.UI.LiteralControl(vbCrLf))
+        Return head
+    End Function
+
+    <System.Diagnostics.DebuggerNonUserCode()>
     Private Sub __BuildControlTree(ByVal __ctrl As pharmacy_erxlinking_aspx)
         InitializeCulture()
+        __ctrl.EnableEventValidation = False
         Dim head As System.Web.UI.HtmlControls.HtmlHead
         Dim form As System.Web.UI.HtmlControls.HtmlForm
         Dim parser As System.Web.UI.IParserAccessor = __ctrl
@@ -224,6 +246,13 @@ Partial Public Class pharmacy_erxlinking_aspx
         AddWrappedFileDependencies(__fileDependencies)
         Request.ValidateInput()
     End Sub
+
+    ' The markup's AutoEventWireup="false": Page_Load is wired by its Handles clause alone.
+    Protected Overrides ReadOnly Property SupportAutoEvents() As Boolean
+        Get
+            Return False
+        End Get
+    End Property
 
     <System.Diagnostics.DebuggerNonUserCode()>
     Public Overrides Function GetTypeHashCode() As Integer
