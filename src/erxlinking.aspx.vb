@@ -549,7 +549,7 @@ Public Class Pharmacy_ErxLinking
                         DRow("ItemSlno") = ip_diagslno + 1
                     Else
                         _genFun.RunScript(Me, "ShowError('Warning','Procedure Already added');", False)
-                        CType(Footer.FindControl("lblDiagDesc"), Label).Focus()
+                        CType(Footer.FindControl("txtDiagnosis"), HtmlInputText).Focus()
                         Exit Sub
                     End If
                     DRow("ICC_DESC") = DirectCast(Footer.FindControl("hidFootDiagnosis"), HtmlInputHidden).Value

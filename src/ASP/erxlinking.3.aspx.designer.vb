@@ -348,6 +348,9 @@ Partial Public Class pharmacy_erxlinking_aspx
         parser.AddParsedSubObject(primaryItem)
         secondaryItem = __BuildControl__control93()
         parser.AddParsedSubObject(secondaryItem)
+        ' Mono's HtmlSelect drops its parsed items whenever it is data-bound (here with the repeater's footer),
+        ' where .NET keeps them: bound to their own values, the same items come back on either host.
+        selectControl.DataSource = New String() {primaryItem.Value, secondaryItem.Value}
         Return selectControl
     End Function
 
