@@ -42,6 +42,20 @@ Public Class OpenAndSearchTests
         Assert.Contains("ShowError('Warning', 'Record not found.');", html)
     End Sub
 
+    <Fact>
+    Public Sub ClearResetsTheFiltersAndDatesAndReloadsTheList()
+        Dim client As New PageClient(site)
+        client.SignIn()
+        client.PostBack("aspsearchBtn", New Dictionary(Of String, String) From {
+            {"txterxrefno", "2000012"}, {"cmbStatus", "Download eRx"}, {"cmbInsurance", "INS2"}, {"txtFromDate", "01/01/2026"}})
+        Dim html As String = client.PostBack("btnClear")
+        Assert.Equal("", client.InputValue("txterxrefno"))
+        Assert.Equal("", PageClient.FormValues(html)("cmbStatus"))
+        Assert.Equal("", PageClient.FormValues(html)("cmbInsurance"))
+        Assert.Equal(Date.Today.AddDays(-5).ToString("dd/MM/yyyy"), client.InputValue("txtFromDate"))
+        Assert.Equal(7, ErxRefs(html).Length)
+    End Sub
+
     Friend Shared Function ErxRefs(ByVal html As String) As String()
         Return Text.RegularExpressions.Regex.Matches(html, "<label id=""rptErxtblerxrefno"">([^<]*)</label>") _
             .Cast(Of Text.RegularExpressions.Match)().Select(Function(m) m.Groups(1).Value).ToArray()

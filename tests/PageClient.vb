@@ -81,6 +81,16 @@ Public Class PageClient
         Return Nothing
     End Function
 
+    ''' <summary>The name of the index-th form field named ...$id, as in a repeater's rows.</summary>
+    Public Function FieldName(ByVal id As String, Optional ByVal index As Integer = 0) As String
+        Return Regex.Matches(Html, "<(?:input|select)\b[^>]*\bname=""([^""]*\$" & id & ")""").Cast(Of Match)().ElementAt(index).Groups(1).Value
+    End Function
+
+    ''' <summary>The texts of the labels (spans) of a repeater whose ID is id, in the order shown.</summary>
+    Public Function LabelTexts(ByVal id As String) As String()
+        Return Regex.Matches(Html, "<span id=""[^""]*_" & id & "_\d+"">([^<]*)</span>").Cast(Of Match)().Select(Function(m) WebUtility.HtmlDecode(m.Groups(1).Value)).ToArray()
+    End Function
+
     ''' <summary>The values the browser would submit: inputs that are not buttons, and each select's chosen option.</summary>
     Public Shared Function FormValues(ByVal html As String) As Dictionary(Of String, String)
         Dim values As New Dictionary(Of String, String)

@@ -18,11 +18,20 @@ INSERT INTO ERX (DR_SLNO, ERXUPID, ERXREFNO, PH_CODE, PT_NO, MEMBERID, DO_CODE, 
     (16, 1106, '2000016', 'PH1', 'TP000002', 'MEM-12', 'DR1', 'INS2', datetime('now', 'localtime', '-1 days'), '2026-01-02', 'Cancelled', 'Y'),
     (17, 1107, '2000017', 'PH1', 'TP000002', 'MEM-12', 'DR1', 'INS2', datetime('now', 'localtime', '-10 days'), '2026-01-02', 'Send P.A. Req.', 'N'),
     (18, 1108, '2000018', 'PH2', 'TP000002', 'MEM-12', 'DR1', 'INS2', datetime('now', 'localtime'), '2026-01-02', 'Send P.A. Req.', 'N'),
-    (19, 1109, '2000019', 'PH1', 'TP000002', 'MEM-19', 'DR1', 'INS1', datetime('now', 'localtime', '-1 days'), '2026-01-02', 'Send P.A. Req.', 'N');
-INSERT INTO ERX_DIAGNOSIS (DR_SLNO, DIA_CODE, DIA_TYPE) VALUES (11, 'A01', 1), (11, 'B02', 2), (19, 'A01', 1), (19, 'B02', 2);
+    (19, 1109, '2000019', 'PH1', 'TP000002', 'MEM-19', 'DR1', 'INS1', datetime('now', 'localtime', '-1 days'), '2026-01-02', 'Send P.A. Req.', 'N'),
+    (20, 1110, '2000020', 'PH2', 'TP000002', 'MEM-20', 'DR1', 'INS1', datetime('now', 'localtime'), '2026-01-02', 'Send P.A. Req.', 'N');
+INSERT INTO ERX_DIAGNOSIS (DR_SLNO, DIA_CODE, DIA_TYPE) VALUES (11, 'A01', 1), (11, 'B02', 2), (19, 'A01', 1), (19, 'B02', 2), (20, 'C03', 2);
 INSERT INTO ERX_MEDICINE (DR_SLNO, IT_CODE, ACT_CODE, DRN_QTY, ITN_RATE, PTN_DISPER, DOSAGE, DURATION, DAYS) VALUES
     (11, 'ITA', 'ACT-A', 10, 2.5, 0, 'twice a day', '5 days', 5),
     (19, 'ITA', 'ACT-A', 10, 2.5, 0, 'twice a day', '5 days', 5),
-    (19, 'ITB', 'ACT-B', 20, 0, 0, 'once a day', '10 days', 10);
+    (19, 'ITB', 'ACT-B', 20, 0, 0, 'once a day', '10 days', 10),
+    (12, 'ITB', 'ACT-B', 20, 0, 0, 'once a day', '10 days', 10),
+    (20, 'ITA', 'ACT-A', 10, 2.5, 0, 'twice a day', '5 days', 5);
 INSERT INTO PRIORAUTH_MAST (DR_SLNO, CU_CODE) VALUES (11, 'CUS1');
 INSERT INTO PATIENT_ALLERGY (PT_NO, MEDDESC, GEN_DESC, OTHERALLERGY) VALUES ('TP000001', 'Penicillin V 250mg', 'Phenoxymethylpenicillin', 'Dust');
+-- A credit bill of 2000013 whose medicine came back, and a cash bill of 2000015 whose did not.
+INSERT INTO BILL_MAST (BMC_SLNO, BM_NO, BMC_TYPE, BMD_DATE, PT_NO, HOC_PTNAME, ERXREFNO, BMN_NETAMT) VALUES
+    (31, 'CR-13', 'CREDIT', datetime('now', 'localtime', '-2 days'), 'TP000002', 'Test Patient Two', '2000013', 12.5),
+    (32, 'CS-15', 'CASH', datetime('now', 'localtime', '-4 days'), 'TP000002', 'Test Patient Two', '2000015', 40);
+INSERT INTO BILL_DETAIL (BMC_SLNO, IT_CODE, BDN_QTY) VALUES (31, 'ITA', 5), (32, 'ITB', 10);
+INSERT INTO BILL_RETURN (BMC_SLNO, IT_CODE, BRN_QTY) VALUES (31, 'ITA', 5);
