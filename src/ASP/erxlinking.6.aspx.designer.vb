@@ -206,6 +206,9 @@ Partial Public Class pharmacy_erxlinking_aspx
         Dim manager As New System.Web.UI.ScriptManager()
         ScriptManager1 = manager
         manager.ID = "ScriptManager1"
+        ' Under Mono the resource-based literals render nothing, so the update panels' markup is not whole there and a
+        ' partial update would leave the old eRx list beside the new one: on that host the page posts back whole.
+        manager.EnablePartialRendering = Type.GetType("Mono.Runtime") Is Nothing
         Return manager
     End Function
 
@@ -218,7 +221,7 @@ Partial Public Class pharmacy_erxlinking_aspx
         Dim parser As System.Web.UI.IParserAccessor = head
         parser.AddParsedSubObject(New System.Web.UI.LiteralControl(vbCrLf & "    <meta http-equiv=""Content-Type"" content=""text/html; charset=utf-8"" />" & vbCrLf & "    "))
         parser.AddParsedSubObject(title)
-        parser.AddParsedSubObject(New System.Web.UI.LiteralControl(vbCrLf))
+        parser.AddParsedSubObject(New System.Web.UI.LiteralControl(vbCrLf & "    <script src=""../node_modules/jquery/dist/jquery.min.js"" type=""text/javascript""></script>" & vbCrLf & "    <script src=""../node_modules/jquery.maskedinput/src/jquery.maskedinput.js"" type=""text/javascript""></script>" & vbCrLf & "    <script src=""../jqueryui/js/Consultation.js"" type=""text/javascript""></script>" & vbCrLf))
         Return head
     End Function
 
