@@ -20,8 +20,9 @@ Public Class SiteFixture
     Public Sub New()
         Dim top As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", ".."))
         siteRoot = Path.Combine(Path.GetTempPath(), "erx-site-" & Guid.NewGuid().ToString("N"))
-        CopyFolder(Path.Combine(top, "src", "bin"), Path.Combine(siteRoot, "bin"))
-        CopyFolder(Path.Combine(top, "src", "Pharmacy"), Path.Combine(siteRoot, "Pharmacy"))
+        For Each folder As String In {"bin", "Pharmacy", "jqueryui", "img", "Img", "node_modules"}
+            CopyFolder(Path.Combine(top, "src", folder), Path.Combine(siteRoot, folder))
+        Next
         For Each name As String In {"web.config", "PrecompiledApp.config", "Login.aspx"}
             File.Copy(Path.Combine(top, "src", name), Path.Combine(siteRoot, name))
         Next
@@ -93,6 +94,9 @@ Public Class SiteFixture
         Directory.CreateDirectory(target)
         For Each file As String In Directory.GetFiles(source)
             IO.File.Copy(file, Path.Combine(target, Path.GetFileName(file)))
+        Next
+        For Each folder As String In Directory.GetDirectories(source)
+            CopyFolder(folder, Path.Combine(target, Path.GetFileName(folder)))
         Next
     End Sub
 
