@@ -77,8 +77,9 @@
         });
     };
 
+    // The server calls it before the dialog's markup has been read.
     window.AllergicMedicine = function () {
-        $('#divAllergicMedicine').css('display', 'block');
+        $(function () { $('#divAllergicMedicine').css('display', 'block'); });
     };
 
     window.updatedispnc = function () {
@@ -86,9 +87,10 @@
     };
 
     // Stand-ins for the larger program's exchange of eRx and authorisations with the payers, and its billing, which
-    // this page does not hold: each tells the person which step was handed on for which eRx.
-    function handedOn(step) {
-        ShowError('Information', step + ' for eRx ' + selectedErx() + ' is handed on to the pharmacy system.');
+    // this page does not hold: each tells the person which step was handed on, for which eRx where there is one.
+    function handedOn(step, erx) {
+        erx = arguments.length > 1 ? erx : selectedErx();
+        ShowError('Information', step + (erx ? ' for eRx ' + erx : '') + ' is handed on to the pharmacy system.');
     }
     window.sendPA = function () { handedOn('Send P.A. request'); };
     window.downloadERX = function () { handedOn('Download eRx'); };
@@ -115,6 +117,7 @@
     });
 
     $(document).on('click', '[id="btnView"]', function () {
+        selectRow(this);
         $('#hfDignosysDrslno').val(rowField(this, 'input[id*="hidrptdrslno"]').val());
         $('#btErxEdit').trigger('click');
     });
@@ -134,12 +137,41 @@
         $('#divPriorRequest').css('display', 'none');
     });
 
+    // Sends the prior request of the eRx that the dialog shows, as its row's Send P.A. Req. button does.
+    $(document).on('click', '#btPriorRequest', function (e) {
+        e.preventDefault();
+        $('#aspsendPABtn').trigger('click');
+    });
+
+    // The diagnosis footer posts what is typed into its boxes in their hidden fields too, as EditRow fills them.
+    var footerHiddenFields = { txtDiagnosis: 'hidFootDiagnosis', cmbType: 'hidfootType' };
+    $(document).on('input change', '[id$="_txtDiagnosis"], [id$="_cmbType"]', function () {
+        var box = this.id.replace(/^.*_/, '');
+        $('#' + this.id.slice(0, -box.length) + footerHiddenFields[box]).val($(this).val());
+    });
+
+    // F10 in the edit dialog lists the patient's allergies (lblAllergyMedicine: 'Press F10').
+    $(document).on('keydown', function (e) {
+        if (e.which === 121 && $('#divPriorRequest').is(':visible')) {
+            e.preventDefault();
+            $('#btAllergicMed').trigger('click');
+        }
+    });
+
     $(document).on('click', '#CancelDispensebtn', function () {
-        $('#divCancelDispense').css('display', 'block');
+        $('#txtErxRefNoCancel').val('');
+        $('#btbindgrid').trigger('click');
     });
 
     $(document).on('click', '#btnCancelErxSerach', function (e) {
         e.preventDefault();
         $('#btnERXCancelDispense').trigger('click');
+    });
+
+    $(document).on('click', '#GetnewAuthBtn', function () { handedOn('Get new authorisation'); });
+    $(document).on('click', '#ExtErxBtn', function () { handedOn('External eRx'); });
+    $(document).on('click', '#btnRefund', function (e) {
+        e.preventDefault();
+        handedOn('Refund & cancel', $.trim($('#txtErxRefNoCancel').val()));
     });
 })(jQuery);
