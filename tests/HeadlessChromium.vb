@@ -59,6 +59,13 @@ Public Class HeadlessChromium
         End While
     End Sub
 
+    ''' <summary>Presses and releases a key, as on the keyboard, in the focused page.</summary>
+    Public Sub PressKey(ByVal key As String, ByVal keyCode As Integer)
+        For Each type As String In {"rawKeyDown", "keyUp"}
+            Send("Input.dispatchKeyEvent", New Dictionary(Of String, Object) From {{"type", type}, {"key", key}, {"code", key}, {"windowsVirtualKeyCode", keyCode}})
+        Next
+    End Sub
+
     Private Function Send(ByVal method As String, ByVal parameters As Dictionary(Of String, Object)) As Dictionary(Of String, Object)
         lastId += 1
         Dim message As String = serializer.Serialize(New Dictionary(Of String, Object) From {{"id", lastId}, {"method", method}, {"params", parameters}})
