@@ -130,19 +130,19 @@ Public Class Pharmacy_ErxLinking
             Dim dataView As DataView = New DataView(ErxDetailsDT)
 
             If cmbStatus.Value <> "" Then
-                dataView.RowFilter = "CURRENT_STAT = '" & cmbStatus.Value.Replace("'", "''") & "'"
+                dataView.RowFilter = If(dataView.RowFilter = "", "", dataView.RowFilter & " AND ") & "CURRENT_STAT = '" & cmbStatus.Value.Replace("'", "''") & "'"
             End If
             If cmbInsurance.Value <> "" Then
-                dataView.RowFilter = "in_code = '" & cmbInsurance.Value.Replace("'", "''") & "'"
+                dataView.RowFilter = If(dataView.RowFilter = "", "", dataView.RowFilter & " AND ") & "in_code = '" & cmbInsurance.Value.Replace("'", "''") & "'"
             End If
             If txterxrefno.Value <> "" Then
-                dataView.RowFilter = "ERXREFNO = '" & txterxrefno.Value.Replace("'", "''") & "'"
+                dataView.RowFilter = If(dataView.RowFilter = "", "", dataView.RowFilter & " AND ") & "ERXREFNO = '" & txterxrefno.Value.Replace("'", "''") & "'"
             End If
             If txtmemid.Value <> "" Then
-                dataView.RowFilter = "memberid = '" & txtmemid.Value.Replace("'", "''") & "'"
+                dataView.RowFilter = If(dataView.RowFilter = "", "", dataView.RowFilter & " AND ") & "memberid = '" & txtmemid.Value.Replace("'", "''") & "'"
             End If
             If txtPatientName.Value <> "" Then
-                dataView.RowFilter = "PTC_PTNAME like '%" & txtPatientName.Value.Replace("'", "''") & "%'"
+                dataView.RowFilter = If(dataView.RowFilter = "", "", dataView.RowFilter & " AND ") & "PTC_PTNAME like '%" & txtPatientName.Value.Replace("'", "''") & "%'"
             End If
             If txtPatientNo.Value.Trim.Length > 0 Then
                 Dim objPatientBLL = New Cylaza.Mediware.CAS.Domain.PatientBLL()
@@ -151,7 +151,7 @@ Public Class Pharmacy_ErxLinking
             End If
 
             If txtPatientNo.Value <> "" Then
-                dataView.RowFilter = "pt_no = '" & txtPatientNo.Value.Replace("'", "''") & "'"
+                dataView.RowFilter = If(dataView.RowFilter = "", "", dataView.RowFilter & " AND ") & "pt_no = '" & txtPatientNo.Value.Replace("'", "''") & "'"
             End If
 
             If ErxDetailsDT.Rows.Count > 0 Then

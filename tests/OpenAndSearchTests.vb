@@ -30,7 +30,7 @@ Public Class OpenAndSearchTests
     End Sub
 
     <Fact>
-    Public Sub SearchByErxRefFindsItsRowAndOneThatFindsNothingSaysSo()
+    Public Sub SearchFindsTheRowsThatMeetEveryFilterAndOneThatFindsNothingSaysSo()
         Dim client As New PageClient(site)
         client.SignIn()
         Dim html As String = client.PostBack("aspsearchBtn", New Dictionary(Of String, String) From {{"txterxrefno", "2000013"}})
@@ -40,6 +40,9 @@ Public Class OpenAndSearchTests
         html = client.PostBack("aspsearchBtn", New Dictionary(Of String, String) From {{"txterxrefno", "2000017"}})
         Assert.Empty(ErxRefs(html))
         Assert.Contains("ShowError('Warning', 'Record not found.');", html)
+
+        html = client.PostBack("aspsearchBtn", New Dictionary(Of String, String) From {{"txterxrefno", ""}, {"cmbStatus", "Update Dispense"}, {"cmbInsurance", "INS2"}})
+        Assert.Equal({"2000013"}, ErxRefs(html))
     End Sub
 
     <Fact>
