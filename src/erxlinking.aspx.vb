@@ -748,13 +748,13 @@ Public Class Pharmacy_ErxLinking
 
                 If ErxPtDiagdt.Rows.Count > 0 Then
                     For k = 0 To ErxPtDiagdt.Rows.Count - 1
-                        If ErxPtDiagdt.Rows(k).Item("DIA_TYPEDESC").ToString.Trim = CType(rptDiagnosys.Items(v).FindControl("lblTypeDesc"), Label).Text.Trim Then
+                        If ErxPtDiagdt.Rows(k).Item("DIA_CODE").ToString.Trim = CType(rptDiagnosys.Items(v).FindControl("lblCode"), Label).Text.Trim And ErxPtDiagdt.Rows(k).Item("DIA_TYPEDESC").ToString.Trim = CType(rptDiagnosys.Items(v).FindControl("lblTypeDesc"), Label).Text.Trim Then
+                            lobj.ORG_DIA_CODE = ErxPtDiagdt.Rows(k).Item("DIA_CODE").ToString.Trim
+                            lobj.ORG_DIA_TYPE = ErxPtDiagdt.Rows(k).Item("DIA_TYPEDESC").ToString.Trim
+                        ElseIf ErxPtDiagdt.Rows(k).Item("DIA_TYPEDESC").ToString.Trim = CType(rptDiagnosys.Items(v).FindControl("lblTypeDesc"), Label).Text.Trim Then
                             lobj.ORG_DIA_CODE = ErxPtDiagdt.Rows(k).Item("DIA_CODE").ToString.Trim
                         ElseIf ErxPtDiagdt.Rows(k).Item("DIA_CODE").ToString.Trim = CType(rptDiagnosys.Items(v).FindControl("lblCode"), Label).Text.Trim Then
-                            lobj.ORG_DIA_TYPE = ErxPtDiagdt.Rows(k).Item("DIA_TYPE").ToString.Trim
-                        ElseIf ErxPtDiagdt.Rows(k).Item("DIA_CODE").ToString.Trim = CType(rptDiagnosys.Items(v).FindControl("lblCode"), Label).Text.Trim And ErxPtDiagdt.Rows(k).Item("DIA_TYPEDESC").ToString.Trim = CType(rptDiagnosys.Items(v).FindControl("lblTypeDesc"), Label).Text.Trim Then
-                            lobj.ORG_DIA_CODE = ErxPtDiagdt.Rows(k).Item("DIA_CODE").ToString.Trim
-                            lobj.ORG_DIA_TYPE = ErxPtDiagdt.Rows(k).Item("DIA_TYPE").ToString.Trim
+                            lobj.ORG_DIA_TYPE = ErxPtDiagdt.Rows(k).Item("DIA_TYPEDESC").ToString.Trim
                         End If
                     Next
                 End If
