@@ -813,9 +813,12 @@ Public Class Pharmacy_ErxLinking
 
             If Result = True Then
                 _genFun.RunScript(Me, "ShowError('Success', 'Data updated Successfully.');", True)
+            Else
+                _genFun.RunScript(Me, "ShowError('Error', 'Failed to update Data.');", True)
             End If
         Catch ex As Exception
             _genFun.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
+            RunScript("ShowError('Error','Failed to update Data.');")
         End Try
     End Sub
 

@@ -89,7 +89,7 @@ Public Class EditDialogTests
     End Sub
 
     <Fact>
-    Public Sub SaveWarnsOnMissingInput()
+    Public Sub SaveWarnsOnMissingOrWrongInput()
         Dim cases As New Dictionary(Of String, String) From {
             {"txtQty|0", "Quantity not entered"},
             {"txtRate|0", "M.R.P should be greater than Zero,Please Check Purchase"},
@@ -107,6 +107,10 @@ Public Class EditDialogTests
         Assert.Contains("ShowError('Warning','Diagnosis Not Selected');", withoutCode.PostBack("bterxDiagnosisSave"))
 
         Assert.Contains("ShowError('Warning','Primary Diagnosis Not Selected');", OpenDialog("20").PostBack("bterxDiagnosisSave"))
+        Dim wrongQuantity As PageClient = OpenDialog("11")
+        Dim failed As String = wrongQuantity.PostBack("bterxDiagnosisSave", New Dictionary(Of String, String) From {{wrongQuantity.FieldName("txtQty"), "ten"}})
+        Assert.Contains("ShowError('Error','Failed to update Data.');", failed)
+        Assert.DoesNotContain("Data updated Successfully.", failed)
         Assert.Equal(2, site.Query("SELECT * FROM ERX_DIAGNOSIS WHERE DR_SLNO = 11").Rows.Count)
     End Sub
 
