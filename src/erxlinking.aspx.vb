@@ -402,8 +402,8 @@ Public Class Pharmacy_ErxLinking
             DtMast.Columns.Add("Saved")
             DtMast.Columns.Add("Removed")
             DtMast.Columns.Add("Edited")
-            rptDiagnosys.DataSource = DtMast
-            rptDiagnosys.DataBind()
+            rptProirRequest.DataSource = DtMast
+            rptProirRequest.DataBind()
         Catch ex As Exception
             _genFun.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
         End Try
@@ -1069,7 +1069,7 @@ Public Class Pharmacy_ErxLinking
                     Crdate = DateTime.Now
                 End If
             Else
-                Crdate = DateTime.Now.ToString("dd/MM/yyyy")
+                Crdate = DateTime.Today
             End If
 
             PhInsurDT = _objpharmacy.GetphInsurance()
