@@ -200,22 +200,22 @@ Partial Public Class pharmacy_erxlinking_aspx
         Dim rowLiteral As DataBoundLiteralControl = __BuildControl__control68()
         Dim itemSlno, saved, removed, edited, proMastSlNo As HtmlInputHidden
         Dim editButton, deleteButton As ImageButton
-        Dim rowHidden As HtmlInputHidden
-        Dim firstLabel, secondLabel, thirdLabel As Label
+        Dim slnoHidden As HtmlInputHidden
+        Dim descLabel, codeLabel, typeLabel As Label
         Dim orgDiaType, drSlno, orgDrSlno, orgDiaCode As HtmlInputHidden
         Dim parser As IParserAccessor = parent
         parser.AddParsedSubObject(rowLiteral)
-        rowHidden = __BuildControl__control69()
-        parser.AddParsedSubObject(rowHidden)
+        slnoHidden = __BuildControl__control69()
+        parser.AddParsedSubObject(slnoHidden)
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                        </td>" & vbCrLf & "                                        <td  nowrap>" & vbCrLf & "                                         "))
-        firstLabel = __BuildControl__control70()
-        parser.AddParsedSubObject(firstLabel)
+        descLabel = __BuildControl__control70()
+        parser.AddParsedSubObject(descLabel)
         parser.AddParsedSubObject(New LiteralControl("                                        " & vbCrLf & "                                        </td>                                        " & vbCrLf & "                                        <td nowrap>  " & vbCrLf & "                                         "))
-        secondLabel = __BuildControl__control71()
-        parser.AddParsedSubObject(secondLabel)
+        codeLabel = __BuildControl__control71()
+        parser.AddParsedSubObject(codeLabel)
         parser.AddParsedSubObject(New LiteralControl("  " & vbCrLf & "                                        </td>" & vbCrLf & "                                         <td nowrap>" & vbCrLf & "                                             "))
-        thirdLabel = __BuildControl__control72()
-        parser.AddParsedSubObject(thirdLabel)
+        typeLabel = __BuildControl__control72()
+        parser.AddParsedSubObject(typeLabel)
         parser.AddParsedSubObject(New LiteralControl("      " & vbCrLf & "                                               "))
         orgDiaType = __BuildControl__control73()
         parser.AddParsedSubObject(orgDiaType)

@@ -16,10 +16,10 @@ Partial Public Class pharmacy_erxlinking_aspx
 
     <System.Diagnostics.DebuggerNonUserCode()>
     Private Sub __BuildControl__control147(ByVal __ctrl As System.Web.UI.UpdatePanelTriggerCollection)
-        Dim bindGridTrigger As System.Web.UI.AsyncPostBackTrigger = __BuildControl__control148()
+        Dim cancelDispenseTrigger As System.Web.UI.AsyncPostBackTrigger = __BuildControl__control148()
+        __ctrl.Add(cancelDispenseTrigger)
+        Dim bindGridTrigger As System.Web.UI.AsyncPostBackTrigger = __BuildControl__control149()
         __ctrl.Add(bindGridTrigger)
-        Dim serverClickTrigger As System.Web.UI.AsyncPostBackTrigger = __BuildControl__control149()
-        __ctrl.Add(serverClickTrigger)
     End Sub
 
     <System.Diagnostics.DebuggerNonUserCode()>
