@@ -11,7 +11,6 @@ Partial Public Class pharmacy_erxlinking_aspx
 
     <DebuggerNonUserCode()>
     Private Function __BuildControlbtnCancelErxSerach() As Button
-        Dim builtControl As Button
         Dim ctl As New Button()
         btnCancelErxSerach = ctl
         ctl.ApplyStyleSheetSkin(Me)
@@ -21,8 +20,7 @@ Partial Public Class pharmacy_erxlinking_aspx
         ctl.ToolTip = "Search"
         ctl.AccessKey = "E"
         CType(ctl, IAttributeAccessor).SetAttribute("Style", "margin-right: 40px; width: 30%;")
-        builtControl = ctl
-        Return builtControl
+        Return ctl
     End Function
 
     <DebuggerNonUserCode()>
@@ -33,13 +31,11 @@ Partial Public Class pharmacy_erxlinking_aspx
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control133() As DataBoundLiteralControl
-        Dim builtControl As DataBoundLiteralControl
         Dim literal As New DataBoundLiteralControl(2, 1)
         literal.SetStaticString(0, vbCrLf & "                                            ")
         literal.SetStaticString(1, "                                              " & vbCrLf & "                                        ")
         AddHandler literal.DataBinding, AddressOf __DataBind__control133
-        builtControl = literal
-        Return builtControl
+        Return literal
     End Function
 
     Public Sub __DataBind__control133(sender As Object, e As EventArgs)
@@ -51,25 +47,21 @@ Partial Public Class pharmacy_erxlinking_aspx
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control132() As HtmlTableCell
-        Dim builtControl As HtmlTableCell
         Dim cell As New HtmlTableCell("td")
         cell.Align = "center"
         Dim literal As DataBoundLiteralControl = __BuildControl__control133()
         Dim parser As IParserAccessor = cell
         parser.AddParsedSubObject(literal)
-        builtControl = cell
-        Return builtControl
+        Return cell
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control135() As DataBoundLiteralControl
-        Dim builtControl As DataBoundLiteralControl
         Dim literal As New DataBoundLiteralControl(2, 1)
         literal.SetStaticString(0, vbCrLf & "                                        ")
         literal.SetStaticString(1, "                                                     " & vbCrLf & "                                        ")
         AddHandler literal.DataBinding, AddressOf __DataBind__control135
-        builtControl = literal
-        Return builtControl
+        Return literal
     End Function
 
     Public Sub __DataBind__control135(sender As Object, e As EventArgs)
@@ -81,24 +73,20 @@ Partial Public Class pharmacy_erxlinking_aspx
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control134() As HtmlTableCell
-        Dim builtControl As HtmlTableCell
         Dim cell As New HtmlTableCell("td")
         Dim literal As DataBoundLiteralControl = __BuildControl__control135()
         Dim parser As IParserAccessor = cell
         parser.AddParsedSubObject(literal)
-        builtControl = cell
-        Return builtControl
+        Return cell
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control137() As DataBoundLiteralControl
-        Dim builtControl As DataBoundLiteralControl
         Dim literal As New DataBoundLiteralControl(2, 1)
         literal.SetStaticString(0, "  " & vbCrLf & "                                        ")
         literal.SetStaticString(1, "                                     " & vbCrLf & "                                        ")
         AddHandler literal.DataBinding, AddressOf __DataBind__control137
-        builtControl = literal
-        Return builtControl
+        Return literal
     End Function
 
     Public Sub __DataBind__control137(sender As Object, e As EventArgs)
@@ -110,24 +98,20 @@ Partial Public Class pharmacy_erxlinking_aspx
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control136() As HtmlTableCell
-        Dim builtControl As HtmlTableCell
         Dim cell As New HtmlTableCell("td")
         Dim literal As DataBoundLiteralControl = __BuildControl__control137()
         Dim parser As IParserAccessor = cell
         parser.AddParsedSubObject(literal)
-        builtControl = cell
-        Return builtControl
+        Return cell
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control139() As DataBoundLiteralControl
-        Dim builtControl As DataBoundLiteralControl
         Dim literal As New DataBoundLiteralControl(2, 1)
         literal.SetStaticString(0, vbCrLf & "                                         ")
         literal.SetStaticString(1, "                                       " & vbCrLf & "                                        ")
         AddHandler literal.DataBinding, AddressOf __DataBind__control139
-        builtControl = literal
-        Return builtControl
+        Return literal
     End Function
 
     Public Sub __DataBind__control139(sender As Object, e As EventArgs)
@@ -139,24 +123,20 @@ Partial Public Class pharmacy_erxlinking_aspx
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control138() As HtmlTableCell
-        Dim builtControl As HtmlTableCell
         Dim cell As New HtmlTableCell("td")
         Dim literal As DataBoundLiteralControl = __BuildControl__control139()
         Dim parser As IParserAccessor = cell
         parser.AddParsedSubObject(literal)
-        builtControl = cell
-        Return builtControl
+        Return cell
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control141() As DataBoundLiteralControl
-        Dim builtControl As DataBoundLiteralControl
         Dim literal As New DataBoundLiteralControl(2, 1)
         literal.SetStaticString(0, "  " & vbCrLf & "                                         ")
         literal.SetStaticString(1, "                                       " & vbCrLf & "                                        ")
         AddHandler literal.DataBinding, AddressOf __DataBind__control141
-        builtControl = literal
-        Return builtControl
+        Return literal
     End Function
 
     Public Sub __DataBind__control141(sender As Object, e As EventArgs)
@@ -168,24 +148,20 @@ Partial Public Class pharmacy_erxlinking_aspx
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control140() As HtmlTableCell
-        Dim builtControl As HtmlTableCell
         Dim cell As New HtmlTableCell("td")
         Dim literal As DataBoundLiteralControl = __BuildControl__control141()
         Dim parser As IParserAccessor = cell
         parser.AddParsedSubObject(literal)
-        builtControl = cell
-        Return builtControl
+        Return cell
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control143() As DataBoundLiteralControl
-        Dim builtControl As DataBoundLiteralControl
         Dim literal As New DataBoundLiteralControl(2, 1)
         literal.SetStaticString(0, "  " & vbCrLf & "                                        ")
         literal.SetStaticString(1, "                                      " & vbCrLf & "                                        ")
         AddHandler literal.DataBinding, AddressOf __DataBind__control143
-        builtControl = literal
-        Return builtControl
+        Return literal
     End Function
 
     Public Sub __DataBind__control143(sender As Object, e As EventArgs)
@@ -197,24 +173,20 @@ Partial Public Class pharmacy_erxlinking_aspx
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control142() As HtmlTableCell
-        Dim builtControl As HtmlTableCell
         Dim cell As New HtmlTableCell("td")
         Dim literal As DataBoundLiteralControl = __BuildControl__control143()
         Dim parser As IParserAccessor = cell
         parser.AddParsedSubObject(literal)
-        builtControl = cell
-        Return builtControl
+        Return cell
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control145() As DataBoundLiteralControl
-        Dim builtControl As DataBoundLiteralControl
         Dim literal As New DataBoundLiteralControl(2, 1)
         literal.SetStaticString(0, "  " & vbCrLf & "                                          ")
         literal.SetStaticString(1, "                                    " & vbCrLf & "                                        ")
         AddHandler literal.DataBinding, AddressOf __DataBind__control145
-        builtControl = literal
-        Return builtControl
+        Return literal
     End Function
 
     Public Sub __DataBind__control145(sender As Object, e As EventArgs)
@@ -226,14 +198,12 @@ Partial Public Class pharmacy_erxlinking_aspx
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control144() As HtmlTableCell
-        Dim builtControl As HtmlTableCell
         Dim cell As New HtmlTableCell("td")
         CType(cell, IAttributeAccessor).SetAttribute("style", "text-align:right;")
         Dim literal As DataBoundLiteralControl = __BuildControl__control145()
         Dim parser As IParserAccessor = cell
         parser.AddParsedSubObject(literal)
-        builtControl = cell
-        Return builtControl
+        Return cell
     End Function
 
     <DebuggerNonUserCode()>
@@ -256,14 +226,12 @@ Partial Public Class pharmacy_erxlinking_aspx
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control130() As HtmlTableRow
-        Dim builtControl As HtmlTableRow
         Dim row As New HtmlTableRow()
         row.TemplateControl = Me
         row.BgColor = "#f0efef"
         row.ID = "lstrow"
         __BuildControl__control131(row.Cells)
-        builtControl = row
-        Return builtControl
+        Return row
     End Function
 
     <DebuggerNonUserCode()>
@@ -284,20 +252,17 @@ Partial Public Class pharmacy_erxlinking_aspx
 
     <DebuggerNonUserCode()>
     Private Function __BuildControlrptDispenseCancel() As Repeater
-        Dim builtControl As Repeater
         Dim ctl As New Repeater()
         rptDispenseCancel = ctl
         ctl.HeaderTemplate = New CompiledTemplateBuilder(New BuildTemplateMethod(AddressOf __BuildControl__control128))
         ctl.ItemTemplate = New CompiledTemplateBuilder(New BuildTemplateMethod(AddressOf __BuildControl__control129))
         ctl.FooterTemplate = New CompiledTemplateBuilder(New BuildTemplateMethod(AddressOf __BuildControl__control146))
         ctl.ID = "rptDispenseCancel"
-        builtControl = ctl
-        Return builtControl
+        Return ctl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControlbtnRefund() As Button
-        Dim builtControl As Button
         Dim ctl As New Button()
         btnRefund = ctl
         ctl.ApplyStyleSheetSkin(Me)
@@ -308,13 +273,11 @@ Partial Public Class pharmacy_erxlinking_aspx
         ctl.AccessKey = "F"
         CType(ctl, IAttributeAccessor).SetAttribute("Style", "margin-right: 5px;width: 14%;margin-top: 20px;margin-left: 40%;")
         ctl.OnClientClick = "document.all[1].style.cursor = 'wait'"
-        builtControl = ctl
-        Return builtControl
+        Return ctl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControldivCancelDispense() As HtmlGenericControl
-        Dim builtControl As HtmlGenericControl
         Dim div As New HtmlGenericControl("div")
         divCancelDispense = div
         div.TemplateControl = Me
@@ -340,26 +303,22 @@ Partial Public Class pharmacy_erxlinking_aspx
         ctlRefund = __BuildControlbtnRefund()
         parser.AddParsedSubObject(ctlRefund)
         parser.AddParsedSubObject(New LiteralControl("  </td></tr> </table>  " & vbCrLf & "                    </div>" & vbCrLf & "               " & vbCrLf & "        "))
-        builtControl = div
-        Return builtControl
+        Return div
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControlbtnERXCancelDispense() As HtmlInputButton
-        Dim builtControl As HtmlInputButton
         Dim ctl As New HtmlInputButton()
         btnERXCancelDispense = ctl
         ctl.TemplateControl = Me
         CType(ctl, IAttributeAccessor).SetAttribute("type", "button")
         ctl.ID = "btnERXCancelDispense"
         CType(ctl, IAttributeAccessor).SetAttribute("style", "display: none;")
-        builtControl = ctl
-        Return builtControl
+        Return ctl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControlbtbindgrid() As HtmlInputButton
-        Dim builtControl As HtmlInputButton
         Dim ctl As New HtmlInputButton()
         btbindgrid = ctl
         ctl.TemplateControl = Me
@@ -367,8 +326,7 @@ Partial Public Class pharmacy_erxlinking_aspx
         CType(ctl, IAttributeAccessor).SetAttribute("type", "button")
         ctl.Value = "button"
         CType(ctl, IAttributeAccessor).SetAttribute("style", "display: none;")
-        builtControl = ctl
-        Return builtControl
+        Return ctl
     End Function
 
     <DebuggerNonUserCode()>
@@ -500,125 +458,104 @@ Partial Public Class pharmacy_erxlinking_aspx
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control148() As AsyncPostBackTrigger
-        Dim builtTrigger As AsyncPostBackTrigger
         Dim trigger As New AsyncPostBackTrigger()
         trigger.ControlID = "btnERXCancelDispense"
         trigger.EventName = "ServerClick"
-        builtTrigger = trigger
-        Return builtTrigger
+        Return trigger
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControlhidcurdate() As HtmlInputHidden
-        Dim builtControl As HtmlInputHidden
         Dim ctl As New HtmlInputHidden()
         hidcurdate = ctl
         ctl.TemplateControl = Me
         CType(ctl, IAttributeAccessor).SetAttribute("type", "hidden")
         ctl.ID = "hidcurdate"
-        builtControl = ctl
-        Return builtControl
+        Return ctl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControlhidcurday() As HtmlInputHidden
-        Dim builtControl As HtmlInputHidden
         Dim ctl As New HtmlInputHidden()
         hidcurday = ctl
         ctl.TemplateControl = Me
         CType(ctl, IAttributeAccessor).SetAttribute("type", "hidden")
         ctl.ID = "hidcurday"
-        builtControl = ctl
-        Return builtControl
+        Return ctl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControlhidcurmonth() As HtmlInputHidden
-        Dim builtControl As HtmlInputHidden
         Dim ctl As New HtmlInputHidden()
         hidcurmonth = ctl
         ctl.TemplateControl = Me
         CType(ctl, IAttributeAccessor).SetAttribute("type", "hidden")
         ctl.ID = "hidcurmonth"
-        builtControl = ctl
-        Return builtControl
+        Return ctl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControlhidcuryear() As HtmlInputHidden
-        Dim builtControl As HtmlInputHidden
         Dim ctl As New HtmlInputHidden()
         hidcuryear = ctl
         ctl.TemplateControl = Me
         CType(ctl, IAttributeAccessor).SetAttribute("type", "hidden")
         ctl.ID = "hidcuryear"
-        builtControl = ctl
-        Return builtControl
+        Return ctl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControlhidrefno() As HtmlInputHidden
-        Dim builtControl As HtmlInputHidden
         Dim ctl As New HtmlInputHidden()
         hidrefno = ctl
         ctl.TemplateControl = Me
         CType(ctl, IAttributeAccessor).SetAttribute("type", "hidden")
         ctl.ID = "hidrefno"
-        builtControl = ctl
-        Return builtControl
+        Return ctl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControlhidmemid() As HtmlInputHidden
-        Dim builtControl As HtmlInputHidden
         Dim ctl As New HtmlInputHidden()
         hidmemid = ctl
         ctl.TemplateControl = Me
         CType(ctl, IAttributeAccessor).SetAttribute("type", "hidden")
         ctl.ID = "hidmemid"
-        builtControl = ctl
-        Return builtControl
+        Return ctl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControlhiddrslno() As HtmlInputHidden
-        Dim builtControl As HtmlInputHidden
         Dim ctl As New HtmlInputHidden()
         hiddrslno = ctl
         ctl.TemplateControl = Me
         CType(ctl, IAttributeAccessor).SetAttribute("type", "hidden")
         ctl.ID = "hiddrslno"
-        builtControl = ctl
-        Return builtControl
+        Return ctl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControlhiderxupid() As HtmlInputHidden
-        Dim builtControl As HtmlInputHidden
         Dim ctl As New HtmlInputHidden()
         hiderxupid = ctl
         ctl.TemplateControl = Me
         CType(ctl, IAttributeAccessor).SetAttribute("type", "hidden")
         ctl.ID = "hiderxupid"
-        builtControl = ctl
-        Return builtControl
+        Return ctl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControlhfptno() As HtmlInputHidden
-        Dim builtControl As HtmlInputHidden
         Dim ctl As New HtmlInputHidden()
         hfptno = ctl
         ctl.TemplateControl = Me
         CType(ctl, IAttributeAccessor).SetAttribute("type", "hidden")
         ctl.ID = "hfptno"
-        builtControl = ctl
-        Return builtControl
+        Return ctl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControltxterxrefno() As HtmlInputText
-        Dim builtControl As HtmlInputText
         Dim ctl As New HtmlInputText()
         txterxrefno = ctl
         ctl.TemplateControl = Me
@@ -629,13 +566,11 @@ Partial Public Class pharmacy_erxlinking_aspx
         ctl.MaxLength = 10
         ctl.Value = ""
         CType(ctl, IAttributeAccessor).SetAttribute("placeholder", "Erx Ref No")
-        builtControl = ctl
-        Return builtControl
+        Return ctl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControltxtmemid() As HtmlInputText
-        Dim builtControl As HtmlInputText
         Dim ctl As New HtmlInputText()
         txtmemid = ctl
         ctl.TemplateControl = Me
@@ -643,13 +578,11 @@ Partial Public Class pharmacy_erxlinking_aspx
         ctl.Name = "txtmemid"
         CType(ctl, IAttributeAccessor).SetAttribute("class", "input_single")
         CType(ctl, IAttributeAccessor).SetAttribute("placeholder", "Member ID")
-        builtControl = ctl
-        Return builtControl
+        Return ctl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControltxtPatientName() As HtmlInputText
-        Dim builtControl As HtmlInputText
         Dim ctl As New HtmlInputText()
         txtPatientName = ctl
         ctl.TemplateControl = Me
@@ -660,13 +593,11 @@ Partial Public Class pharmacy_erxlinking_aspx
         ctl.MaxLength = 100
         ctl.Value = ""
         CType(ctl, IAttributeAccessor).SetAttribute("placeholder", "Patient Name")
-        builtControl = ctl
-        Return builtControl
+        Return ctl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControltxtPatientNo() As HtmlInputText
-        Dim builtControl As HtmlInputText
         Dim ctl As New HtmlInputText()
         txtPatientNo = ctl
         ctl.TemplateControl = Me
@@ -677,13 +608,11 @@ Partial Public Class pharmacy_erxlinking_aspx
         ctl.MaxLength = 100
         CType(ctl, IAttributeAccessor).SetAttribute("placeholder", "Patient ID")
         ctl.Value = ""
-        builtControl = ctl
-        Return builtControl
+        Return ctl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControlcmbStatus() As HtmlSelect
-        Dim builtControl As HtmlSelect
         Dim ctl As New HtmlSelect()
         cmbStatus = ctl
         ctl.TemplateControl = Me
@@ -698,99 +627,84 @@ Partial Public Class pharmacy_erxlinking_aspx
         parser.AddParsedSubObject(New ListItem("Send P.A. Req.", "Send P.A. Req."))
         parser.AddParsedSubObject(New ListItem("Update Dispense", "Update Dispense"))
         parser.AddParsedSubObject(New ListItem("Waiting for Auth", "Waiting for Auth"))
-        builtControl = ctl
-        Return builtControl
+        Return ctl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControlaspsearchBtn() As Button
-        Dim builtControl As Button
         Dim ctl As New Button()
         aspsearchBtn = ctl
         ctl.ApplyStyleSheetSkin(Me)
         ctl.ID = "aspsearchBtn"
         CType(ctl, IAttributeAccessor).SetAttribute("Style", "display: none")
         ctl.UseSubmitBehavior = False
-        builtControl = ctl
-        Return builtControl
+        Return ctl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControlaspsendPABtn() As Button
-        Dim builtControl As Button
         Dim ctl As New Button()
         aspsendPABtn = ctl
         ctl.ApplyStyleSheetSkin(Me)
         ctl.ID = "aspsendPABtn"
         CType(ctl, IAttributeAccessor).SetAttribute("Style", "display: none")
         ctl.UseSubmitBehavior = False
-        builtControl = ctl
-        Return builtControl
+        Return ctl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControlaspdownloadERXBtn() As Button
-        Dim builtControl As Button
         Dim ctl As New Button()
         aspdownloadERXBtn = ctl
         ctl.ApplyStyleSheetSkin(Me)
         ctl.ID = "aspdownloadERXBtn"
         CType(ctl, IAttributeAccessor).SetAttribute("Style", "display: none")
         ctl.UseSubmitBehavior = False
-        builtControl = ctl
-        Return builtControl
+        Return ctl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControlaspupadetDispnBtn() As Button
-        Dim builtControl As Button
         Dim ctl As New Button()
         aspupadetDispnBtn = ctl
         ctl.ApplyStyleSheetSkin(Me)
         ctl.ID = "aspupadetDispnBtn"
         CType(ctl, IAttributeAccessor).SetAttribute("Style", "display: none")
         ctl.UseSubmitBehavior = False
-        builtControl = ctl
-        Return builtControl
+        Return ctl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControlaspWaitngForAuthBtn() As Button
-        Dim builtControl As Button
         Dim ctl As New Button()
         aspWaitngForAuthBtn = ctl
         ctl.ApplyStyleSheetSkin(Me)
         ctl.ID = "aspWaitngForAuthBtn"
         CType(ctl, IAttributeAccessor).SetAttribute("Style", "display: none")
         ctl.UseSubmitBehavior = False
-        builtControl = ctl
-        Return builtControl
+        Return ctl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControlaspremoveBtn() As Button
-        Dim builtControl As Button
         Dim ctl As New Button()
         aspremoveBtn = ctl
         ctl.ApplyStyleSheetSkin(Me)
         ctl.ID = "aspremoveBtn"
         CType(ctl, IAttributeAccessor).SetAttribute("Style", "display: none")
         ctl.UseSubmitBehavior = False
-        builtControl = ctl
-        Return builtControl
+        Return ctl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControlbtnRefreshDownload() As Button
-        Dim builtControl As Button
         Dim ctl As New Button()
         btnRefreshDownload = ctl
         ctl.ApplyStyleSheetSkin(Me)
         ctl.ID = "btnRefreshDownload"
         CType(ctl, IAttributeAccessor).SetAttribute("Style", "display: none")
         ctl.UseSubmitBehavior = False
-        builtControl = ctl
-        Return builtControl
+        Return ctl
     End Function
 
 End Class

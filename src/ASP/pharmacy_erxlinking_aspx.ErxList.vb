@@ -11,7 +11,6 @@ Partial Public Class pharmacy_erxlinking_aspx
 
     <System.Diagnostics.DebuggerNonUserCode()>
     Private Function __BuildControlcmbInsurance() As HtmlSelect
-        Dim built As HtmlSelect
         Dim ctrl As HtmlSelect = New HtmlSelect()
         Me.cmbInsurance = ctrl
         ctrl.TemplateControl = Me
@@ -19,13 +18,11 @@ Partial Public Class pharmacy_erxlinking_aspx
         ctrl.Name = "cmbInsurance"
         ctrl.ID = "cmbInsurance"
         CType(ctrl, IAttributeAccessor).SetAttribute("placeholder", "Insurance")
-        built = ctrl
-        Return built
+        Return ctrl
     End Function
 
     <System.Diagnostics.DebuggerNonUserCode()>
     Private Function __BuildControltxtFromDate() As HtmlInputText
-        Dim built As HtmlInputText
         Dim ctrl As HtmlInputText = New HtmlInputText()
         Me.txtFromDate = ctrl
         ctrl.TemplateControl = Me
@@ -34,13 +31,11 @@ Partial Public Class pharmacy_erxlinking_aspx
         ctrl.Name = "txtFromDate"
         ctrl.ID = "txtFromDate"
         CType(ctrl, IAttributeAccessor).SetAttribute("placeholder", "From Date")
-        built = ctrl
-        Return built
+        Return ctrl
     End Function
 
     <System.Diagnostics.DebuggerNonUserCode()>
     Private Function __BuildControltxtToDate() As HtmlInputText
-        Dim built As HtmlInputText
         Dim ctrl As HtmlInputText = New HtmlInputText()
         Me.txtToDate = ctrl
         ctrl.TemplateControl = Me
@@ -49,13 +44,11 @@ Partial Public Class pharmacy_erxlinking_aspx
         ctrl.Name = "txtToDate"
         ctrl.ID = "txtToDate"
         CType(ctrl, IAttributeAccessor).SetAttribute("placeholder", "To Date")
-        built = ctrl
-        Return built
+        Return ctrl
     End Function
 
     <System.Diagnostics.DebuggerNonUserCode()>
     Private Function __BuildControlsearchBtn() As HtmlInputButton
-        Dim built As HtmlInputButton
         Dim ctrl As HtmlInputButton = New HtmlInputButton()
         Me.searchBtn = ctrl
         ctrl.TemplateControl = Me
@@ -65,13 +58,11 @@ Partial Public Class pharmacy_erxlinking_aspx
         CType(ctrl, IAttributeAccessor).SetAttribute("class", "NewButton")
         CType(ctrl, IAttributeAccessor).SetAttribute("style", "width:100px")
         CType(ctrl, IAttributeAccessor).SetAttribute("accesskey", "R")
-        built = ctrl
-        Return built
+        Return ctrl
     End Function
 
     <System.Diagnostics.DebuggerNonUserCode()>
     Private Function __BuildControlbtnClear() As HtmlInputButton
-        Dim built As HtmlInputButton
         Dim ctrl As HtmlInputButton = New HtmlInputButton()
         Me.btnClear = ctrl
         ctrl.TemplateControl = Me
@@ -81,8 +72,7 @@ Partial Public Class pharmacy_erxlinking_aspx
         CType(ctrl, IAttributeAccessor).SetAttribute("style", "min-width:100px")
         CType(ctrl, IAttributeAccessor).SetAttribute("class", "NewButton")
         CType(ctrl, IAttributeAccessor).SetAttribute("accesskey", "C")
-        built = ctrl
-        Return built
+        Return ctrl
     End Function
 
     <System.Diagnostics.DebuggerNonUserCode()>
@@ -93,14 +83,12 @@ Partial Public Class pharmacy_erxlinking_aspx
 
     <System.Diagnostics.DebuggerNonUserCode()>
     Private Function __BuildControl__control20() As DataBoundLiteralControl
-        Dim built As DataBoundLiteralControl
         Dim ctrl As DataBoundLiteralControl = New DataBoundLiteralControl(2, 1)
         ctrl.TemplateControl = Me
         ctrl.SetStaticString(0, vbCrLf & "                                <body>" & vbCrLf & "                                    <tr>" & vbCrLf & "                                          <td style=""width: 2%;"">" & vbCrLf & "                                     <label id=""rptErxtblSLNO"">")
         ctrl.SetStaticString(1, "</label>" & vbCrLf & "                                        ")
         AddHandler ctrl.DataBinding, AddressOf Me.__DataBind__control20
-        built = ctrl
-        Return built
+        Return ctrl
     End Function
 
     Public Sub __DataBind__control20(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -111,14 +99,12 @@ Partial Public Class pharmacy_erxlinking_aspx
 
     <System.Diagnostics.DebuggerNonUserCode()>
     Private Function __BuildControl__control21() As HtmlInputHidden
-        Dim built As HtmlInputHidden
         Dim ctrl As HtmlInputHidden = New HtmlInputHidden()
         ctrl.TemplateControl = Me
         ctrl.ID = "hidrptupID"
         CType(ctrl, IAttributeAccessor).SetAttribute("type", "hidden")
         AddHandler ctrl.DataBinding, AddressOf Me.__DataBinding__control21
-        built = ctrl
-        Return built
+        Return ctrl
     End Function
 
     Public Sub __DataBinding__control21(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -129,14 +115,12 @@ Partial Public Class pharmacy_erxlinking_aspx
 
     <System.Diagnostics.DebuggerNonUserCode()>
     Private Function __BuildControl__control22() As HtmlInputHidden
-        Dim built As HtmlInputHidden
         Dim ctrl As HtmlInputHidden = New HtmlInputHidden()
         ctrl.TemplateControl = Me
         ctrl.ID = "hfRequestCancel"
         CType(ctrl, IAttributeAccessor).SetAttribute("type", "hidden")
         AddHandler ctrl.DataBinding, AddressOf Me.__DataBinding__control22
-        built = ctrl
-        Return built
+        Return ctrl
     End Function
 
     Public Sub __DataBinding__control22(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -147,7 +131,6 @@ Partial Public Class pharmacy_erxlinking_aspx
 
     <System.Diagnostics.DebuggerNonUserCode()>
     Private Function __BuildControl__control23() As DataBoundLiteralControl
-        Dim built As DataBoundLiteralControl
         Dim ctrl As DataBoundLiteralControl = New DataBoundLiteralControl(5, 4)
         ctrl.TemplateControl = Me
         ctrl.SetStaticString(0, vbCrLf & "                                        </td>" & vbCrLf & "                                        <td style=""width: 7%; "">" & vbCrLf & "                                      " & vbCrLf & "                                          <label id=""rptErxtblptno""> ")
@@ -156,8 +139,7 @@ Partial Public Class pharmacy_erxlinking_aspx
         ctrl.SetStaticString(3, "</label>" & vbCrLf & "                                        </td>" & vbCrLf & "                                        <td style=""width: 20%;"">" & vbCrLf & "                                    <label id=""rptErxtbldoctor"">")
         ctrl.SetStaticString(4, " </label>" & vbCrLf & "                                     ")
         AddHandler ctrl.DataBinding, AddressOf Me.__DataBind__control23
-        built = ctrl
-        Return built
+        Return ctrl
     End Function
 
     Public Sub __DataBind__control23(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -171,14 +153,12 @@ Partial Public Class pharmacy_erxlinking_aspx
 
     <System.Diagnostics.DebuggerNonUserCode()>
     Private Function __BuildControl__control24() As HtmlInputHidden
-        Dim built As HtmlInputHidden
         Dim ctrl As HtmlInputHidden = New HtmlInputHidden()
         ctrl.TemplateControl = Me
         ctrl.ID = "rptErxhiddoCode"
         CType(ctrl, IAttributeAccessor).SetAttribute("type", "hidden")
         AddHandler ctrl.DataBinding, AddressOf Me.__DataBinding__control24
-        built = ctrl
-        Return built
+        Return ctrl
     End Function
 
     Public Sub __DataBinding__control24(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -189,15 +169,13 @@ Partial Public Class pharmacy_erxlinking_aspx
 
     <System.Diagnostics.DebuggerNonUserCode()>
     Private Function __BuildControl__control25() As DataBoundLiteralControl
-        Dim built As DataBoundLiteralControl
         Dim ctrl As DataBoundLiteralControl = New DataBoundLiteralControl(3, 2)
         ctrl.TemplateControl = Me
         ctrl.SetStaticString(0, vbCrLf & "                                        </td>     " & vbCrLf & "                                         <td style=""width: 10%;"">" & vbCrLf & "                                    <label id=""rptErxtblerxrefno"">")
         ctrl.SetStaticString(1, "</label>" & vbCrLf & "                                        </td>     " & vbCrLf & "                                         <td style=""width: 10%;"">" & vbCrLf & "                                    <label id=""rptErxtblmemid"">")
         ctrl.SetStaticString(2, "</label>" & vbCrLf & "                                    ")
         AddHandler ctrl.DataBinding, AddressOf Me.__DataBind__control25
-        built = ctrl
-        Return built
+        Return ctrl
     End Function
 
     Public Sub __DataBind__control25(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -209,14 +187,12 @@ Partial Public Class pharmacy_erxlinking_aspx
 
     <System.Diagnostics.DebuggerNonUserCode()>
     Private Function __BuildControl__control26() As HtmlInputHidden
-        Dim built As HtmlInputHidden
         Dim ctrl As HtmlInputHidden = New HtmlInputHidden()
         ctrl.TemplateControl = Me
         ctrl.ID = "hidrptdrslno"
         CType(ctrl, IAttributeAccessor).SetAttribute("type", "hidden")
         AddHandler ctrl.DataBinding, AddressOf Me.__DataBinding__control26
-        built = ctrl
-        Return built
+        Return ctrl
     End Function
 
     Public Sub __DataBinding__control26(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -227,15 +203,13 @@ Partial Public Class pharmacy_erxlinking_aspx
 
     <System.Diagnostics.DebuggerNonUserCode()>
     Private Function __BuildControl__control27() As DataBoundLiteralControl
-        Dim built As DataBoundLiteralControl
         Dim ctrl As DataBoundLiteralControl = New DataBoundLiteralControl(3, 2)
         ctrl.TemplateControl = Me
         ctrl.SetStaticString(0, vbCrLf & "                                        </td>     " & vbCrLf & "                                         <td style=""width: 18%;"">" & vbCrLf & "                                    ")
         ctrl.SetStaticString(1, vbCrLf & "                                        </td> " & vbCrLf & "                                          <td  class ='btnclass'>" & vbCrLf & "                                    ")
         ctrl.SetStaticString(2, vbCrLf & "                                        </td> " & vbCrLf & "                                         <td class ='btnclass'>" & vbCrLf & "                                    " & vbCrLf & "                                        </td>                                          " & vbCrLf & "                                    </tr>" & vbCrLf & "                                </body>" & vbCrLf & "                            ")
         AddHandler ctrl.DataBinding, AddressOf Me.__DataBind__control27
-        built = ctrl
-        Return built
+        Return ctrl
     End Function
 
     Public Sub __DataBind__control27(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -292,7 +266,6 @@ Partial Public Class pharmacy_erxlinking_aspx
 
     <System.Diagnostics.DebuggerNonUserCode()>
     Private Function __BuildControlrptErx() As Repeater
-        Dim built As Repeater
         Dim ctrl As Repeater = New Repeater()
         Me.rptErx = ctrl
         ctrl.TemplateControl = Me
@@ -300,13 +273,11 @@ Partial Public Class pharmacy_erxlinking_aspx
         ctrl.ItemTemplate = New CompiledTemplateBuilder(New BuildTemplateMethod(AddressOf Me.__BuildControl__control19))
         ctrl.FooterTemplate = New CompiledTemplateBuilder(New BuildTemplateMethod(AddressOf Me.__BuildControl__control28))
         ctrl.ID = "rptErx"
-        built = ctrl
-        Return built
+        Return ctrl
     End Function
 
     <System.Diagnostics.DebuggerNonUserCode()>
     Private Function __BuildControlGetnewAuthBtn() As HtmlInputButton
-        Dim built As HtmlInputButton
         Dim ctrl As HtmlInputButton = New HtmlInputButton()
         Me.GetnewAuthBtn = ctrl
         ctrl.TemplateControl = Me
@@ -315,13 +286,11 @@ Partial Public Class pharmacy_erxlinking_aspx
         ctrl.Value = "Get New Auth."
         CType(ctrl, IAttributeAccessor).SetAttribute("style", "width:105px")
         CType(ctrl, IAttributeAccessor).SetAttribute("class", "NewButton")
-        built = ctrl
-        Return built
+        Return ctrl
     End Function
 
     <System.Diagnostics.DebuggerNonUserCode()>
     Private Function __BuildControlExtErxBtn() As HtmlInputButton
-        Dim built As HtmlInputButton
         Dim ctrl As HtmlInputButton = New HtmlInputButton()
         Me.ExtErxBtn = ctrl
         ctrl.TemplateControl = Me
@@ -330,13 +299,11 @@ Partial Public Class pharmacy_erxlinking_aspx
         ctrl.Value = "External ERX"
         CType(ctrl, IAttributeAccessor).SetAttribute("style", "width:105px")
         CType(ctrl, IAttributeAccessor).SetAttribute("class", "NewButton")
-        built = ctrl
-        Return built
+        Return ctrl
     End Function
 
     <System.Diagnostics.DebuggerNonUserCode()>
     Private Function __BuildControlRefreshBtn() As HtmlInputButton
-        Dim built As HtmlInputButton
         Dim ctrl As HtmlInputButton = New HtmlInputButton()
         Me.RefreshBtn = ctrl
         ctrl.TemplateControl = Me
@@ -345,13 +312,11 @@ Partial Public Class pharmacy_erxlinking_aspx
         ctrl.Value = "Refresh"
         CType(ctrl, IAttributeAccessor).SetAttribute("style", "width:105px")
         CType(ctrl, IAttributeAccessor).SetAttribute("class", "NewButton")
-        built = ctrl
-        Return built
+        Return ctrl
     End Function
 
     <System.Diagnostics.DebuggerNonUserCode()>
     Private Function __BuildControlCancelDispensebtn() As HtmlInputButton
-        Dim built As HtmlInputButton
         Dim ctrl As HtmlInputButton = New HtmlInputButton()
         Me.CancelDispensebtn = ctrl
         ctrl.TemplateControl = Me
@@ -360,24 +325,20 @@ Partial Public Class pharmacy_erxlinking_aspx
         ctrl.Value = "Cancel Dispense"
         CType(ctrl, IAttributeAccessor).SetAttribute("style", "width:105px")
         CType(ctrl, IAttributeAccessor).SetAttribute("class", "NewButton")
-        built = ctrl
-        Return built
+        Return ctrl
     End Function
 
     <System.Diagnostics.DebuggerNonUserCode()>
     Private Function __BuildControl__control33() As HtmlTableCell
-        Dim built As HtmlTableCell
         Dim ctrl As HtmlTableCell = New HtmlTableCell("td")
         CType(ctrl, IAttributeAccessor).SetAttribute("style", "width: 10%; white-space: nowrap;")
         Dim parser As IParserAccessor = ctrl
         parser.AddParsedSubObject(New LiteralControl("Patient ID" & vbCrLf & "                                "))
-        built = ctrl
-        Return built
+        Return ctrl
     End Function
 
     <System.Diagnostics.DebuggerNonUserCode()>
     Private Function __BuildControltxtPatNo() As HtmlInputText
-        Dim built As HtmlInputText
         Dim ctrl As HtmlInputText = New HtmlInputText()
         Me.txtPatNo = ctrl
         ctrl.Name = "txtPatNo"
@@ -385,8 +346,7 @@ Partial Public Class pharmacy_erxlinking_aspx
         ctrl.ID = "txtPatNo"
         CType(ctrl, IAttributeAccessor).SetAttribute("style", "width: 95%; text-transform: uppercase;")
         CType(ctrl, IAttributeAccessor).SetAttribute("autocomplete", "off")
-        built = ctrl
-        Return built
+        Return ctrl
     End Function
 End Class
 End Namespace
