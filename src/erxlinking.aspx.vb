@@ -824,11 +824,11 @@ Public Class Pharmacy_ErxLinking
 
     Protected Sub btnStatusCheck_ServerClick(sender As Object, e As EventArgs) Handles btnStatusCheck.ServerClick
         Try
-            Dim statCheckDTper = _objpharmacy.Chkcurstat(hiderxupid.Value)
-            If statCheckDTper.Rows.Count > 0 Then
-                If statCheckDTper.Rows(0)("CURRENT_STAT").ToString = "Bill Now" Then
+            Dim statCheckDt = _objpharmacy.Chkcurstat(hiderxupid.Value)
+            If statCheckDt.Rows.Count > 0 Then
+                If statCheckDt.Rows(0)("CURRENT_STAT").ToString = "Bill Now" Then
                     _genFun.RunScript(Me, "billNow();", True)
-                ElseIf statCheckDTper.Rows(0)("CURRENT_STAT").ToString = "Cancelled" Then
+                ElseIf statCheckDt.Rows(0)("CURRENT_STAT").ToString = "Cancelled" Then
                     _genFun.RunScript(Me, "ShowError('Warning', 'eRx Request already Cancelled');", True)
                 Else
                     _genFun.RunScript(Me, "ShowError('Warning', 'Status changed');", True)
