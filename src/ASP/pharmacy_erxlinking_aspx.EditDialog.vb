@@ -460,6 +460,7 @@ Partial Public Class pharmacy_erxlinking_aspx
         UpdatePanel7 = panel
         panel.ContentTemplate = New CompiledTemplateBuilder(New BuildTemplateMethod(AddressOf __BuildControl__control29))
         panel.ID = "UpdatePanel7"
+        ' On Mono, UpdatePanel takes no attributes and a TryCast straight from it aborts the runtime: cast from Object.
         Dim accessor As IAttributeAccessor = TryCast(CObj(panel), IAttributeAccessor)
         If accessor IsNot Nothing Then accessor.SetAttribute("style", "height:100%;")
         Return panel
